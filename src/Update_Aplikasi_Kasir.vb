@@ -45,7 +45,7 @@ Public Class Update_Aplikasi_Kasir
             ' Download File Office
             LbDownloadFile.Text = "Office.exe"
             Dim oldOfficeExecutablePath As String = Path.Combine(appDirectory, "Office.exe")
-            Dim newOfficeZipUrl As String = "https://updates.example/update_aplikasi/office/Office.zip"
+            Dim newOfficeZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/Office.zip")
             Dim newOfficeZipPath As String = Path.Combine(appDirectory, "Office.zip")
 
             downloadClient.DownloadFileAsync(New Uri(newOfficeZipUrl), newOfficeZipPath)
@@ -69,7 +69,7 @@ Public Class Update_Aplikasi_Kasir
             If Not File.Exists(BarRetopsFilePath) Then
                 LbDownloadFile.Text = "BarRetops.btw"
 
-                Dim newBarRetopsZipUrl As String = "https://updates.example/update_aplikasi/office/BarRetops.zip"
+                Dim newBarRetopsZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/BarRetops.zip")
                 Dim newBarRetopsZipPath As String = Path.Combine(appDirectory, "BarRetops.zip")
 
                 downloadClient.DownloadFileAsync(New Uri(newBarRetopsZipUrl), newBarRetopsZipPath)
@@ -89,7 +89,7 @@ Public Class Update_Aplikasi_Kasir
             If Not File.Exists(pricecardFilePath) Then
                 LbDownloadFile.Text = "Pricecard.btw"
 
-                Dim newPricecardZipUrl As String = "https://updates.example/update_aplikasi/office/Pricecard.zip"
+                Dim newPricecardZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/Pricecard.zip")
                 Dim newPricecardZipPath As String = Path.Combine(appDirectory, "Pricecard.zip")
 
                 downloadClient.DownloadFileAsync(New Uri(newPricecardZipUrl), newPricecardZipPath)
@@ -109,7 +109,7 @@ Public Class Update_Aplikasi_Kasir
             If Not File.Exists(DocumentFormatOpenXmlFilePath) Then
                 LbDownloadFile.Text = "DocumentFormat.OpenXml.dll"
 
-                Dim newDocOpenXmlZipUrl As String = "https://updates.example/update_aplikasi/office/DocumentFormat.OpenXml.zip"
+                Dim newDocOpenXmlZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/DocumentFormat.OpenXml.zip")
                 Dim newDocOpenXmlZipPath As String = Path.Combine(appDirectory, "DocumentFormat.OpenXml.zip")
 
                 downloadClient.DownloadFileAsync(New Uri(newDocOpenXmlZipUrl), newDocOpenXmlZipPath)
@@ -129,7 +129,7 @@ Public Class Update_Aplikasi_Kasir
             If Not File.Exists(ClosedXmlFilePath) Then
                 LbDownloadFile.Text = "ClosedXML.dll"
 
-                Dim newClosedXmlZipUrl As String = "https://updates.example/update_aplikasi/office/ClosedXML.zip"
+                Dim newClosedXmlZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/ClosedXML.zip")
                 Dim newClosedXmlZipPath As String = Path.Combine(appDirectory, "ClosedXML.zip")
 
                 downloadClient.DownloadFileAsync(New Uri(newClosedXmlZipUrl), newClosedXmlZipPath)
@@ -149,7 +149,7 @@ Public Class Update_Aplikasi_Kasir
             If Not File.Exists(PdfiumViewerFilePath) Then
                 LbDownloadFile.Text = "PdfiumViewer.dll"
 
-                Dim newClosedXmlZipUrl As String = "https://updates.example/update_aplikasi/office/PdfiumViewer.zip"
+                Dim newClosedXmlZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/PdfiumViewer.zip")
                 Dim newClosedXmlZipPath As String = Path.Combine(appDirectory, "PdfiumViewer.zip")
 
                 downloadClient.DownloadFileAsync(New Uri(newClosedXmlZipUrl), newClosedXmlZipPath)
@@ -169,7 +169,7 @@ Public Class Update_Aplikasi_Kasir
             If Not Directory.Exists(x64FilePath) Then
                 LbDownloadFile.Text = "Folder : x64"
 
-                Dim newX64ZipUrl As String = "https://updates.example/update_aplikasi/office/x64.zip"
+                Dim newX64ZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/x64.zip")
                 Dim newX64ZipPath As String = Path.Combine(appDirectory, "x64.zip")
 
                 downloadClient.DownloadFileAsync(New Uri(newX64ZipUrl), newX64ZipPath)
@@ -189,7 +189,7 @@ Public Class Update_Aplikasi_Kasir
             If Not Directory.Exists(x86FilePath) Then
                 LbDownloadFile.Text = "Folder : x86"
 
-                Dim newX86ZipUrl As String = "https://updates.example/update_aplikasi/office/x86.zip"
+                Dim newX86ZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/x86.zip")
                 Dim newX86ZipPath As String = Path.Combine(appDirectory, "x86.zip")
 
                 downloadClient.DownloadFileAsync(New Uri(newX86ZipUrl), newX86ZipPath)

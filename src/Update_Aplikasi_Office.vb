@@ -80,7 +80,7 @@ Public Class Update_Aplikasi_Office
 
                 LbDownloadFile.Text = "ICSharpCode.SharpZipLib.dll"
 
-                urlFileSharpZipLib = "https://files.example/update_aplikasi/office/ICSharp.zip"
+                urlFileSharpZipLib = UpdateUrl("https://files.example/update_aplikasi/office/ICSharp.zip")
                 zipFilePathFileSharpZipLib = Path.Combine(appDirectory, "ICSharp.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
                 client.DownloadFileAsync(New Uri(urlFileSharpZipLib), zipFilePathFileSharpZipLib)
@@ -102,7 +102,7 @@ Public Class Update_Aplikasi_Office
 
 
             ' URL dan direktori tujuan
-            urlFileOffice = "https://files.example/update_aplikasi/office/Office.zip"
+            urlFileOffice = UpdateUrl("https://files.example/update_aplikasi/office/Office.zip")
             zipFilePathFileOffice = Path.Combine(appDirectory, "Office.zip")
             ' Lokasi sementara untuk menyimpan file .zip
             client.DownloadFileAsync(New Uri(urlFileOffice), zipFilePathFileOffice)
@@ -123,7 +123,7 @@ Public Class Update_Aplikasi_Office
             If Not File.Exists(destinationPathFileBarRetops) Then
                 LbDownloadFile.Text = "BarRetops.btw"
 
-                urlFileBarRetops = "https://files.example/update_aplikasi/office/BarRetops.zip"
+                urlFileBarRetops = UpdateUrl("https://files.example/update_aplikasi/office/BarRetops.zip")
                 zipFilePathFileBarRetops = Path.Combine(appDirectory, "BarRetops.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
                 client.DownloadFileAsync(New Uri(urlFileBarRetops), zipFilePathFileBarRetops)
@@ -142,7 +142,7 @@ Public Class Update_Aplikasi_Office
             If Not File.Exists(destinationPathFilePricecard) Then
                 LbDownloadFile.Text = "Pricecard.btw"
 
-                urlFilePricecard = "https://files.example/update_aplikasi/office/Pricecard.zip"
+                urlFilePricecard = UpdateUrl("https://files.example/update_aplikasi/office/Pricecard.zip")
                 zipFilePathFilePricecard = Path.Combine(appDirectory, "Pricecard.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
                 client.DownloadFileAsync(New Uri(urlFilePricecard), zipFilePathFilePricecard)
@@ -162,7 +162,7 @@ Public Class Update_Aplikasi_Office
             If Not File.Exists(destinationPathFileDocumentFormat) Then
                 LbDownloadFile.Text = "DocumentFormat.OpenXml.dll"
 
-                urlFileDocumentFormat = "https://files.example/update_aplikasi/office/DocumentFormat.OpenXml.zip"
+                urlFileDocumentFormat = UpdateUrl("https://files.example/update_aplikasi/office/DocumentFormat.OpenXml.zip")
                 zipFilePathFileDocumentFormat = Path.Combine(appDirectory, "DocumentFormat.OpenXml.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
                 client.DownloadFileAsync(New Uri(urlFileDocumentFormat), zipFilePathFileDocumentFormat)
@@ -181,7 +181,7 @@ Public Class Update_Aplikasi_Office
             If Not File.Exists(destinationPathFileClosedXML) Then
                 LbDownloadFile.Text = "ClosedXML.dll"
 
-                urlFileClosedXML = "https://files.example/update_aplikasi/office/ClosedXML.zip"
+                urlFileClosedXML = UpdateUrl("https://files.example/update_aplikasi/office/ClosedXML.zip")
                 zipFilePathFileClosedXML = Path.Combine(appDirectory, "ClosedXML.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
                 client.DownloadFileAsync(New Uri(urlFileClosedXML), zipFilePathFileClosedXML)
@@ -199,7 +199,7 @@ Public Class Update_Aplikasi_Office
             If Not File.Exists(destinationPathFilePdfiumViewer) Then
                 LbDownloadFile.Text = "PdfiumViewer.dll"
 
-                urlFilePdfiumViewer = "https://files.example/update_aplikasi/office/PdfiumViewer.zip"
+                urlFilePdfiumViewer = UpdateUrl("https://files.example/update_aplikasi/office/PdfiumViewer.zip")
                 zipFilePathFilePdfiumViewer = Path.Combine(appDirectory, "PdfiumViewer.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
                 client.DownloadFileAsync(New Uri(urlFilePdfiumViewer), zipFilePathFilePdfiumViewer)
@@ -218,7 +218,7 @@ Public Class Update_Aplikasi_Office
             If Not Directory.Exists(destinationPathFolderx64) Then
                 LbDownloadFile.Text = "Folder : x64"
 
-                urlFolderx64 = "https://files.example/update_aplikasi/office/x64.zip"
+                urlFolderx64 = UpdateUrl("https://files.example/update_aplikasi/office/x64.zip")
                 zipFilePathFolderx64 = Path.Combine(appDirectory, "x64.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
                 client.DownloadFileAsync(New Uri(urlFolderx64), zipFilePathFolderx64)
@@ -237,7 +237,7 @@ Public Class Update_Aplikasi_Office
             If Not Directory.Exists(destinationPathFolderx86) Then
                 LbDownloadFile.Text = "Folder : x86"
 
-                urlFolderx86 = "https://files.example/update_aplikasi/office/x86.zip"
+                urlFolderx86 = UpdateUrl("https://files.example/update_aplikasi/office/x86.zip")
                 zipFilePathFolderx86 = Path.Combine(appDirectory, "x86.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
                 client.DownloadFileAsync(New Uri(urlFolderx86), zipFilePathFolderx86)
