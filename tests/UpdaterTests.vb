@@ -1,0 +1,160 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports Update_Aplikasi.My
+
+''' <summary>
+''' The stand-in update server (stubs/update_server.sh) on a free port of 127.0.0.1, serving this
+''' build and the Office stand-in.
+''' </summary>
+Public Class UpdateServer
+    Implements IDisposable
+
+    Public Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", ".."))
+    ''' <summary>The configuration folder that this test build sits in, e.g. Debug.</summary>
+    Private Shared ReadOnly Configuration As String = New DirectoryInfo(AppContext.BaseDirectory).Parent.Name
+    Public Shared ReadOnly Build As String = Path.Combine(Root, "src", "bin", Configuration, "net48")
+
+    Public ReadOnly Url As String
+    Private ReadOnly served As String = NewFolder()
+    Private ReadOnly server As Process
+
+    Public Sub New()
+        Dim port = FreePort()
+        Url = "http://127.0.0.1:" & port
+        Dim office = Path.Combine(Root, "stubs", "Office", "bin", Configuration, "net48", "Office.exe")
+        server = Process.Start(New ProcessStartInfo("bash", $"stubs/update_server.sh {port} ""{Build}"" ""{office}"" ""{served}""") With {
+            .WorkingDirectory = Root, .UseShellExecute = False})
+        Dim ready = False
+        For attempt = 1 To 300
+            Try
+                Using client As New TcpClient("127.0.0.1", port)
+                    ready = True
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        If Not ready Then Throw New Exception("The update server stand-in did not start.")
+    End Sub
+
+    Public Shared Function FreePort() As Integer
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port = DirectCast(listener.LocalEndpoint, IPEndPoint).Port
+        listener.Stop()
+        Return port
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        server.Kill()
+        server.WaitForExit()
+        Directory.Delete(served, True)
+    End Sub
+
+End Class
+
+Public Class UpdaterTests
+    Implements IClassFixture(Of UpdateServer)
+
+    Private ReadOnly server As UpdateServer
+
+    Public Sub New(server As UpdateServer)
+        Me.server = server
+    End Sub
+
+    ''' <summary>
+    ''' Copies the build into a fresh folder, lets prepare change it, runs the program there with
+    ''' the argument until it exits by itself, then waits for the Office stand-in's mark.
+    ''' </summary>
+    Private Function RunUpdater(argument As String, Optional prepare As Action(Of String) = Nothing) As String
+        Dim folder = NewFolder()
+        For Each file In Directory.GetFiles(UpdateServer.Build)
+            IO.File.Copy(file, Path.Combine(folder, Path.GetFileName(file)))
+        Next
+        If prepare IsNot Nothing Then prepare(folder)
+        Dim start As New ProcessStartInfo("mono", "UpdateAplikasi.exe " & argument) With {.WorkingDirectory = folder, .UseShellExecute = False}
+        start.EnvironmentVariables("UPDATE_SERVER") = server.Url
+        start.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using updater = Process.Start(start)
+            Assert.True(updater.WaitForExit(180000), "the updater did not finish")
+            Assert.Equal(0, updater.ExitCode)
+        End Using
+        Dim started = Path.Combine(folder, "Office.started")
+        For attempt = 1 To 600
+            If IO.File.Exists(started) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.True(IO.File.Exists(started), "Office.exe was not started")
+        Return folder
+    End Function
+
+    Private Shared Sub AssertInstalled(folder As String)
+        For Each file In {"Office.exe", "BarRetops.btw", "Pricecard.btw", "DocumentFormat.OpenXml.dll", "ClosedXML.dll", "PdfiumViewer.dll", "x64/pdfium.dll", "x86/pdfium.dll"}
+            Assert.True(IO.File.Exists(Path.Combine(folder, file)), file & " is missing")
+        Next
+        Assert.Empty(Directory.GetFiles(folder, "*.zip"))
+    End Sub
+
+    <Fact>
+    Public Sub KasirInstallsTheUpdateAndStartsOffice()
+        AssertInstalled(RunUpdater("kasir"))
+    End Sub
+
+    <Fact>
+    Public Sub OfficeFetchesSharpZipLibWhenMissingAndKeepsExistingFiles()
+        Dim folder = RunUpdater("", Sub(f)
+                                        IO.File.Delete(Path.Combine(f, "ICSharpCode.SharpZipLib.dll"))
+                                        IO.File.WriteAllText(Path.Combine(f, "BarRetops.btw"), "milik toko")
+                                    End Sub)
+        AssertInstalled(folder)
+        Assert.Equal(IO.File.ReadAllBytes(Path.Combine(UpdateServer.Build, "ICSharpCode.SharpZipLib.dll")),
+                     IO.File.ReadAllBytes(Path.Combine(folder, "ICSharpCode.SharpZipLib.dll")))
+        Assert.Equal("milik toko", IO.File.ReadAllText(Path.Combine(folder, "BarRetops.btw")))
+    End Sub
+
+    <Fact>
+    Public Sub SementaraFetchesUpdateOfficeWhichGoesOnAsTheOfficeUpdater()
+        Dim folder = RunUpdater("sementara")
+        Assert.True(IO.File.Exists(Path.Combine(folder, "Update_Office.exe")))
+        Assert.True(IO.File.Exists(Path.Combine(folder, "ICSharpCode.SharpZipLib.dll")))
+        AssertInstalled(folder)
+    End Sub
+
+    ''' <summary>
+    ''' Runs a click on a fresh form of the updater, in an empty folder with no server listening,
+    ''' and returns the MsgBoxC's title and text.
+    ''' </summary>
+    Private Shared Function ClickWithNoServer(Of T As Form)(click As Action(Of T)) As String
+        Dim shown As String = Nothing
+        Dim savedDirectory = Module1.appDirectory
+        Module1.appDirectory = NewFolder()
+        Module1.updateServer = "http://127.0.0.1:" & UpdateServer.FreePort()
+        Try
+            OnUiThread(Sub()
+                           Using form = Activator.CreateInstance(Of T)()
+                               form.Show()
+                               MyProject.Forms.MsgBoxC.MsgTxt.Text = ""
+                               Using Answering(Function(box) box.Exitbt)
+                                   click(form)
+                               End Using
+                               shown = MyProject.Forms.MsgBoxC.InfoTxt.Text & ": " & MyProject.Forms.MsgBoxC.MsgTxt.Text
+                           End Using
+                       End Sub)
+        Finally
+            Module1.appDirectory = savedDirectory
+            Module1.updateServer = Environment.GetEnvironmentVariable("UPDATE_SERVER")
+        End Try
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub UpdatersShowAnErrorWhenTheServerCannotBeReached()
+        Assert.StartsWith("Pesan Errors: Error: ", ClickWithNoServer(Of Update_Aplikasi_Office)(Sub(f) f.Btn_Update.PerformClick()))
+        Assert.StartsWith("Pesan Errors: Error: ", ClickWithNoServer(Of Update_Aplikasi_Kasir)(Sub(f) f.Btn_Update.PerformClick()))
+        Assert.StartsWith("Pesan Errors: Error: ", ClickWithNoServer(Of Update_Sementara)(Sub(f) f.Btn_Update.PerformClick()))
+        Assert.Equal("Perhatian !: File Update_Office.exe tidak ditemukan.",
+                     ClickWithNoServer(Of Update_Sementara)(Sub(f) f.StartOfficeApplication()))
+    End Sub
+
+End Class
