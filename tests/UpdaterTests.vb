@@ -64,7 +64,7 @@ Public Class UpdaterTests
     End Sub
 
     ''' <summary>
-    ''' Copies the build into a fresh folder, lets prepare change it, runs the program there with
+    ''' Copies the build into a fresh folder, lets prepare change it, runs the program from there with
     ''' the argument until it exits by itself, then waits for the Office stand-in's mark.
     ''' </summary>
     Private Function RunUpdater(argument As String, Optional prepare As Action(Of String) = Nothing) As String
@@ -73,11 +73,15 @@ Public Class UpdaterTests
             IO.File.Copy(file, Path.Combine(folder, Path.GetFileName(file)))
         Next
         If prepare IsNot Nothing Then prepare(folder)
-        Dim start As New ProcessStartInfo("mono", "UpdateAplikasi.exe " & argument) With {.WorkingDirectory = folder, .UseShellExecute = False}
+        ' Started from another folder, as a shortcut may start it: the updaters work in their own.
+        Dim start As New ProcessStartInfo("mono", $"""{Path.Combine(folder, "UpdateAplikasi.exe")}"" {argument}") With {
+            .WorkingDirectory = Path.GetTempPath(), .UseShellExecute = False}
         start.EnvironmentVariables("UPDATE_SERVER") = server.Url
         start.EnvironmentVariables("MONO_IOMAP") = "all"
         Using updater = Process.Start(start)
-            Assert.True(updater.WaitForExit(180000), "the updater did not finish")
+            Dim finished = updater.WaitForExit(180000)
+            If Not finished Then updater.Kill()
+            Assert.True(finished, "the updater did not finish")
             Assert.Equal(0, updater.ExitCode)
         End Using
         Dim started = Path.Combine(folder, "Office.started")
