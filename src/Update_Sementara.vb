@@ -60,8 +60,8 @@ Public Class Update_Sementara
             End If
 
             download.DownloadFile(UpdateUrl("https://updates.example/update_aplikasi/office/Update_Office.exe"), appOfficePath)
-            download.DownloadFile(UpdateUrl("https://updates.example/update_aplikasi/office/ICSharp.zip"), Path.Combine(appDirectory, "ICSharp.zip"))
             Dim zipFilePath As String = Path.Combine(appDirectory, "ICSharp.zip")
+            download.DownloadFile(UpdateUrl("https://updates.example/update_aplikasi/office/ICSharp.zip"), zipFilePath)
             Dim dllPath As String = Path.Combine(appDirectory, "ICSharpCode.SharpZipLib.dll")
             File.Move(zipFilePath, dllPath)
 

@@ -132,6 +132,7 @@ Public Class UpdaterTests
     Private Shared Function ClickWithNoServer(Of T As Form)(click As Action(Of T)) As String
         Dim shown As String = Nothing
         Dim savedDirectory = Module1.appDirectory
+        Dim savedServer = Module1.updateServer
         Module1.appDirectory = NewFolder()
         Module1.updateServer = "http://127.0.0.1:" & UpdateServer.FreePort()
         Try
@@ -147,7 +148,7 @@ Public Class UpdaterTests
                        End Sub)
         Finally
             Module1.appDirectory = savedDirectory
-            Module1.updateServer = Environment.GetEnvironmentVariable("UPDATE_SERVER")
+            Module1.updateServer = savedServer
         End Try
         Return shown
     End Function
