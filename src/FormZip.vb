@@ -48,20 +48,21 @@ Public Class FormZip
             if RbtZip.Checked = True Then
                 if RbtFolder.Checked = True Then
                     Dim SourceFolder = TxtLokasiFolder.Text
-                    ' The archive is written next to the folder, not inside it. If it were written
-                    ' inside, the folder scan would pick up the half-written archive as one of its
-                    ' own entries.
-                    Dim zipFilefolder = TxtLokasiFolder.Text & ".zip"
-                    CreateZipFolder(SourceFolder, zipFilefolder)
-
                     Dim sourceH = SourceFolder & "\" & Path.GetFileName(TxtLokasiFolder.Text) & ".zip"
-                    ' File.Move cannot overwrite, so an older archive at the destination is
-                    ' removed first.
+                    ' An older archive at the destination is removed before the folder is scanned,
+                    ' so that it is not packed into the new one, and because File.Move cannot
+                    ' overwrite.
                     If File.Exists(sourceH) = True Then
                         File.Delete(sourceH)
                     End If
 
-                    ' Example: C:\App\Bin is zipped to C:\App\Bin.zip, then moved to
+                    ' The archive is written next to the folder, not inside it. If it were written
+                    ' inside, the folder scan would pick up the half-written archive as one of its
+                    ' own entries. Its name is a fresh one, so no file there is overwritten.
+                    Dim zipFilefolder = TxtLokasiFolder.Text & "." & Path.GetRandomFileName()
+                    CreateZipFolder(SourceFolder, zipFilefolder)
+
+                    ' Example: C:\App\Bin is zipped to a fresh name in C:\App, then moved to
                     ' C:\App\Bin\Bin.zip.
                     File.Move(zipFilefolder, SourceFolder & "\" & Path.GetFileName(TxtLokasiFolder.Text) & ".zip")
                     MsgBoxC.checkp()
@@ -71,15 +72,16 @@ Public Class FormZip
                 if RbtFile.Checked = True Then
                     Dim SourceFolder = TxtLokasiFolder.Text
                     ' This is the parent folder, with its trailing separator kept. Example:
-                    ' C:\App\Bin gives C:\App\ and setup.exe is zipped to C:\App\\setup.zip.
+                    ' C:\App\Bin gives C:\App\ and setup.exe is zipped to a fresh name there, so
+                    ' that no file in it is overwritten.
                     Dim sourceFolderFG = SourceFolder.Substring(0, SourceFolder.Length - Path.GetFileName(TxtLokasiFolder.Text).Length)
 
-                    Dim SourceFolderZip = sourceFolderFG & "\" & Path.GetFileNameWithoutExtension(TxtLokasiFile.Text) & ".zip"
+                    Dim SourceFolderZip = sourceFolderFG & "\" & Path.GetRandomFileName()
 
                     Dim sourceFile = TxtLokasiFile.Text
                     ' This must match SourceFolderZip, because the archive is moved from that
                     ' path.
-                    Dim zipFilePath = SourceFolder.Substring(0, SourceFolder.Length - Path.GetFileName(TxtLokasiFolder.Text).Length) & "\" & Path.GetFileNameWithoutExtension(TxtLokasiFile.Text) & ".zip"
+                    Dim zipFilePath = SourceFolderZip
                     CreateZipFile(sourceFile, zipFilePath)
 
                     Dim sourceH = TxtLokasiFolder.Text & "\" & Path.GetFileNameWithoutExtension(TxtLokasiFile.Text) & ".zip"
@@ -95,9 +97,8 @@ Public Class FormZip
                 End If
             End If
             if RbtUnZip.Checked = True Then
-                ' This is a case-insensitive substring test, so any path containing ".zip"
-                ' anywhere passes.
-                if TxtLokasiFile.Text.ToLower.Contains(".zip") Then
+                ' This is a case-insensitive test of the file's extension.
+                if TxtLokasiFile.Text.ToLower.EndsWith(".zip") Then
                     Dim x = TxtLokasiFile.Text
                     Dim y = TxtLokasiFolder.Text
                     ' Entries are extracted into the archive's own folder.

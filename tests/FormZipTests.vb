@@ -43,31 +43,41 @@ Public Class FormZipTests
 
     <Fact>
     Public Sub ZipFileLandsBesideTheFile()
-        Dim folder = NewFolder()
+        Dim parent = NewFolder()
+        Dim folder = Path.Combine(parent, "toko")
+        Directory.CreateDirectory(folder)
         Dim file = Path.Combine(folder, "nota.txt")
         IO.File.WriteAllText(file, "isi nota")
+        ' An unrelated file in the parent folder under the archive's name stays as it is.
+        IO.File.WriteAllText(Path.Combine(parent, "nota.zip"), "arsip lain")
 
         Dim message = StartZipTool(file, "RbtZip", "RbtFile")
 
         Assert.StartsWith("File Berhasil DiBuat Zip", message)
         Dim zipPath = Path.Combine(folder, "nota.zip")
         Assert.Equal(New Dictionary(Of String, String) From {{"nota.txt", "isi nota"}}, Entries(zipPath))
-        Assert.False(IO.File.Exists(Path.Combine(Path.GetDirectoryName(folder), "nota.zip")))
+        Assert.Equal("arsip lain", IO.File.ReadAllText(Path.Combine(parent, "nota.zip")))
+        Assert.Equal(2, Directory.GetFileSystemEntries(parent).Length)
     End Sub
 
     <Fact>
     Public Sub ZipFolderLandsInsideTheFolderWithItsNameFirst()
-        Dim folder = Path.Combine(NewFolder(), "data")
+        Dim parent = NewFolder()
+        Dim folder = Path.Combine(parent, "data")
         Directory.CreateDirectory(Path.Combine(folder, "sub"))
         IO.File.WriteAllText(Path.Combine(folder, "a.txt"), "A")
         IO.File.WriteAllText(Path.Combine(folder, "sub", "b.txt"), "B")
+        IO.File.WriteAllText(folder & ".zip", "arsip lain")
 
+        ' Zipped twice: the second archive replaces the first and does not hold it.
+        StartZipTool(Path.Combine(folder, "a.txt"), "RbtZip", "RbtFolder")
         Dim message = StartZipTool(Path.Combine(folder, "a.txt"), "RbtZip", "RbtFolder")
 
         Assert.StartsWith("Folder Berhasil DiBuat Zip", message)
         Assert.Equal(New Dictionary(Of String, String) From {{"data/a.txt", "A"}, {"data/sub/b.txt", "B"}},
                      Entries(Path.Combine(folder, "data.zip")))
-        Assert.False(IO.File.Exists(folder & ".zip"))
+        Assert.Equal("arsip lain", IO.File.ReadAllText(folder & ".zip"))
+        Assert.Equal(2, Directory.GetFileSystemEntries(parent).Length)
     End Sub
 
     <Fact>
