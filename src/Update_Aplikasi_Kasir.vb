@@ -35,7 +35,12 @@ Public Class Update_Aplikasi_Kasir
     End Sub
     Private Sub DownloadAndInstallUpdate()
         Try
+            ' Tombol UPDATE dan X tidak aktif selama update berjalan
+            Btn_Update.Enabled = False
+            BtnExit.Enabled = False
             Dim downloadClient As New WebClient()
+            ' Selesai setelah hasil unduhan diketahui; GetResult melempar galat unduhan
+            Dim download As Task
 
             ' Tambahkan penanganan event DownloadProgressChanged
             AddHandler downloadClient.DownloadProgressChanged, AddressOf DownloadProgressChanged
@@ -48,12 +53,13 @@ Public Class Update_Aplikasi_Kasir
             Dim newOfficeZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/Office.zip")
             Dim newOfficeZipPath As String = Path.Combine(appDirectory, "Office.zip")
 
-            downloadClient.DownloadFileAsync(New Uri(newOfficeZipUrl), newOfficeZipPath)
+            download = downloadClient.DownloadFileTaskAsync(New Uri(newOfficeZipUrl), newOfficeZipPath)
 
             ' Tunggu hingga pengunduhan selesai
-            While downloadClient.IsBusy
+            While Not download.IsCompleted
                 Application.DoEvents()
             End While
+            download.GetAwaiter().GetResult()
 
             File.Delete(oldOfficeExecutablePath)
             ExtractZipFile(newOfficeZipPath, appDirectory)
@@ -72,12 +78,13 @@ Public Class Update_Aplikasi_Kasir
                 Dim newBarRetopsZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/BarRetops.zip")
                 Dim newBarRetopsZipPath As String = Path.Combine(appDirectory, "BarRetops.zip")
 
-                downloadClient.DownloadFileAsync(New Uri(newBarRetopsZipUrl), newBarRetopsZipPath)
+                download = downloadClient.DownloadFileTaskAsync(New Uri(newBarRetopsZipUrl), newBarRetopsZipPath)
 
                 ' Tunggu hingga pengunduhan selesai
-                While downloadClient.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(newBarRetopsZipPath, appDirectory)
                 File.Delete(newBarRetopsZipPath)
             End If
@@ -92,12 +99,13 @@ Public Class Update_Aplikasi_Kasir
                 Dim newPricecardZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/Pricecard.zip")
                 Dim newPricecardZipPath As String = Path.Combine(appDirectory, "Pricecard.zip")
 
-                downloadClient.DownloadFileAsync(New Uri(newPricecardZipUrl), newPricecardZipPath)
+                download = downloadClient.DownloadFileTaskAsync(New Uri(newPricecardZipUrl), newPricecardZipPath)
 
                 ' Tunggu hingga pengunduhan selesai
-                While downloadClient.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(newPricecardZipPath, appDirectory)
                 File.Delete(newPricecardZipPath)
             End If
@@ -112,12 +120,13 @@ Public Class Update_Aplikasi_Kasir
                 Dim newDocOpenXmlZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/DocumentFormat.OpenXml.zip")
                 Dim newDocOpenXmlZipPath As String = Path.Combine(appDirectory, "DocumentFormat.OpenXml.zip")
 
-                downloadClient.DownloadFileAsync(New Uri(newDocOpenXmlZipUrl), newDocOpenXmlZipPath)
+                download = downloadClient.DownloadFileTaskAsync(New Uri(newDocOpenXmlZipUrl), newDocOpenXmlZipPath)
 
                 ' Tunggu hingga pengunduhan selesai
-                While downloadClient.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(newDocOpenXmlZipPath, appDirectory)
                 File.Delete(newDocOpenXmlZipPath)
             End If
@@ -132,12 +141,13 @@ Public Class Update_Aplikasi_Kasir
                 Dim newClosedXmlZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/ClosedXML.zip")
                 Dim newClosedXmlZipPath As String = Path.Combine(appDirectory, "ClosedXML.zip")
 
-                downloadClient.DownloadFileAsync(New Uri(newClosedXmlZipUrl), newClosedXmlZipPath)
+                download = downloadClient.DownloadFileTaskAsync(New Uri(newClosedXmlZipUrl), newClosedXmlZipPath)
 
                 ' Tunggu hingga pengunduhan selesai
-                While downloadClient.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(newClosedXmlZipPath, appDirectory)
                 File.Delete(newClosedXmlZipPath)
             End If
@@ -152,12 +162,13 @@ Public Class Update_Aplikasi_Kasir
                 Dim newClosedXmlZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/PdfiumViewer.zip")
                 Dim newClosedXmlZipPath As String = Path.Combine(appDirectory, "PdfiumViewer.zip")
 
-                downloadClient.DownloadFileAsync(New Uri(newClosedXmlZipUrl), newClosedXmlZipPath)
+                download = downloadClient.DownloadFileTaskAsync(New Uri(newClosedXmlZipUrl), newClosedXmlZipPath)
 
                 ' Tunggu hingga pengunduhan selesai
-                While downloadClient.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(newClosedXmlZipPath, appDirectory)
                 File.Delete(newClosedXmlZipPath)
             End If
@@ -172,12 +183,13 @@ Public Class Update_Aplikasi_Kasir
                 Dim newX64ZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/x64.zip")
                 Dim newX64ZipPath As String = Path.Combine(appDirectory, "x64.zip")
 
-                downloadClient.DownloadFileAsync(New Uri(newX64ZipUrl), newX64ZipPath)
+                download = downloadClient.DownloadFileTaskAsync(New Uri(newX64ZipUrl), newX64ZipPath)
 
                 ' Tunggu hingga pengunduhan selesai
-                While downloadClient.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(newX64ZipPath, appDirectory)
                 File.Delete(newX64ZipPath)
             End If
@@ -192,12 +204,13 @@ Public Class Update_Aplikasi_Kasir
                 Dim newX86ZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/x86.zip")
                 Dim newX86ZipPath As String = Path.Combine(appDirectory, "x86.zip")
 
-                downloadClient.DownloadFileAsync(New Uri(newX86ZipUrl), newX86ZipPath)
+                download = downloadClient.DownloadFileTaskAsync(New Uri(newX86ZipUrl), newX86ZipPath)
 
                 ' Tunggu hingga pengunduhan selesai
-                While downloadClient.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(newX86ZipPath, appDirectory)
                 File.Delete(newX86ZipPath)
             End If
@@ -209,6 +222,8 @@ Public Class Update_Aplikasi_Kasir
             MsgBoxC.errorp()
             MsgBoxC.MsgTxt.Text = $"Error: {ex.Message}"
             MsgBoxC.ShowDialog()
+            Btn_Update.Enabled = True
+            BtnExit.Enabled = True
         End Try
 
     End Sub
@@ -257,7 +272,8 @@ Public Class Update_Aplikasi_Kasir
 
         End If
 
-        ' Atur nilai progress bar
+        ' Atur nilai progress bar; tanpa ukuran total dari server, persentase tidak dihitung
+        If e.TotalBytesToReceive <= 0 Then Exit Sub
         Dim persentase As Integer = CInt((e.BytesReceived / CDbl(e.TotalBytesToReceive)) * 100)
         ProgressBar1.Value = persentase
         LbPersen.Text = $"{persentase}%"

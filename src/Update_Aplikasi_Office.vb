@@ -34,8 +34,13 @@ Public Class Update_Aplikasi_Office
     Private Sub DownloadAndInstallUpdate()
 
         Try
+            ' Tombol UPDATE dan X tidak aktif selama update berjalan
+            Btn_Update.Enabled = False
+            BtnExit.Enabled = False
             Dim client As New WebClient()
             AddHandler client.DownloadProgressChanged, AddressOf DownloadProgressChanged
+            ' Selesai setelah hasil unduhan diketahui; GetResult melempar galat unduhan
+            Dim download As Task
 
             Dim urlFileOffice As String
             Dim destinationPathFileOffice As String
@@ -83,11 +88,12 @@ Public Class Update_Aplikasi_Office
                 urlFileSharpZipLib = UpdateUrl("https://files.example/update_aplikasi/office/ICSharp.zip")
                 zipFilePathFileSharpZipLib = Path.Combine(appDirectory, "ICSharp.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
-                client.DownloadFileAsync(New Uri(urlFileSharpZipLib), zipFilePathFileSharpZipLib)
+                download = client.DownloadFileTaskAsync(New Uri(urlFileSharpZipLib), zipFilePathFileSharpZipLib)
                 ' Mendownload file ZIP
-                While client.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
 
                 Dim fileNameOldSharp As String = Path.Combine(appDirectory, "ICSharp.zip")
                 Dim newfileNameSharp As String = Path.Combine(appDirectory, "ICSharpCode.SharpZipLib.dll")
@@ -105,11 +111,12 @@ Public Class Update_Aplikasi_Office
             urlFileOffice = UpdateUrl("https://files.example/update_aplikasi/office/Office.zip")
             zipFilePathFileOffice = Path.Combine(appDirectory, "Office.zip")
             ' Lokasi sementara untuk menyimpan file .zip
-            client.DownloadFileAsync(New Uri(urlFileOffice), zipFilePathFileOffice)
+            download = client.DownloadFileTaskAsync(New Uri(urlFileOffice), zipFilePathFileOffice)
             ' Mendownload file ZIP
-            While client.IsBusy
+            While Not download.IsCompleted
                 Application.DoEvents()
             End While
+            download.GetAwaiter().GetResult()
 
             File.Delete(destinationPathFileOffice)
             ExtractZipFile(zipFilePathFileOffice, appDirectory)
@@ -126,11 +133,12 @@ Public Class Update_Aplikasi_Office
                 urlFileBarRetops = UpdateUrl("https://files.example/update_aplikasi/office/BarRetops.zip")
                 zipFilePathFileBarRetops = Path.Combine(appDirectory, "BarRetops.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
-                client.DownloadFileAsync(New Uri(urlFileBarRetops), zipFilePathFileBarRetops)
+                download = client.DownloadFileTaskAsync(New Uri(urlFileBarRetops), zipFilePathFileBarRetops)
                 ' Mendownload file ZIP
-                While client.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(zipFilePathFileBarRetops, appDirectory)
                 ' Mengekstrak file dari ZIP
                 File.Delete(zipFilePathFileBarRetops)
@@ -145,11 +153,12 @@ Public Class Update_Aplikasi_Office
                 urlFilePricecard = UpdateUrl("https://files.example/update_aplikasi/office/Pricecard.zip")
                 zipFilePathFilePricecard = Path.Combine(appDirectory, "Pricecard.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
-                client.DownloadFileAsync(New Uri(urlFilePricecard), zipFilePathFilePricecard)
+                download = client.DownloadFileTaskAsync(New Uri(urlFilePricecard), zipFilePathFilePricecard)
                 ' Mendownload file ZIP
-                While client.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(zipFilePathFilePricecard, appDirectory)
                 ' Mengekstrak file dari ZIP
                 File.Delete(zipFilePathFilePricecard)
@@ -165,11 +174,12 @@ Public Class Update_Aplikasi_Office
                 urlFileDocumentFormat = UpdateUrl("https://files.example/update_aplikasi/office/DocumentFormat.OpenXml.zip")
                 zipFilePathFileDocumentFormat = Path.Combine(appDirectory, "DocumentFormat.OpenXml.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
-                client.DownloadFileAsync(New Uri(urlFileDocumentFormat), zipFilePathFileDocumentFormat)
+                download = client.DownloadFileTaskAsync(New Uri(urlFileDocumentFormat), zipFilePathFileDocumentFormat)
                 ' Mendownload file ZIP
-                While client.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(zipFilePathFileDocumentFormat, appDirectory)
                 ' Mengekstrak file dari ZIP
                 File.Delete(zipFilePathFileDocumentFormat)
@@ -184,11 +194,12 @@ Public Class Update_Aplikasi_Office
                 urlFileClosedXML = UpdateUrl("https://files.example/update_aplikasi/office/ClosedXML.zip")
                 zipFilePathFileClosedXML = Path.Combine(appDirectory, "ClosedXML.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
-                client.DownloadFileAsync(New Uri(urlFileClosedXML), zipFilePathFileClosedXML)
+                download = client.DownloadFileTaskAsync(New Uri(urlFileClosedXML), zipFilePathFileClosedXML)
                 ' Mendownload file ZIP
-                While client.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(zipFilePathFileClosedXML, appDirectory)
                 ' Mengekstrak file dari ZIP
                 File.Delete(zipFilePathFileClosedXML)
@@ -202,11 +213,12 @@ Public Class Update_Aplikasi_Office
                 urlFilePdfiumViewer = UpdateUrl("https://files.example/update_aplikasi/office/PdfiumViewer.zip")
                 zipFilePathFilePdfiumViewer = Path.Combine(appDirectory, "PdfiumViewer.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
-                client.DownloadFileAsync(New Uri(urlFilePdfiumViewer), zipFilePathFilePdfiumViewer)
+                download = client.DownloadFileTaskAsync(New Uri(urlFilePdfiumViewer), zipFilePathFilePdfiumViewer)
                 ' Mendownload file ZIP
-                While client.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(zipFilePathFilePdfiumViewer, appDirectory)
                 ' Mengekstrak file dari ZIP
                 File.Delete(zipFilePathFilePdfiumViewer)
@@ -221,11 +233,12 @@ Public Class Update_Aplikasi_Office
                 urlFolderx64 = UpdateUrl("https://files.example/update_aplikasi/office/x64.zip")
                 zipFilePathFolderx64 = Path.Combine(appDirectory, "x64.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
-                client.DownloadFileAsync(New Uri(urlFolderx64), zipFilePathFolderx64)
+                download = client.DownloadFileTaskAsync(New Uri(urlFolderx64), zipFilePathFolderx64)
                 ' Mendownload file ZIP
-                While client.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(zipFilePathFolderx64, appDirectory)
                 ' Mengekstrak file dari ZIP
                 File.Delete(zipFilePathFolderx64)
@@ -240,11 +253,12 @@ Public Class Update_Aplikasi_Office
                 urlFolderx86 = UpdateUrl("https://files.example/update_aplikasi/office/x86.zip")
                 zipFilePathFolderx86 = Path.Combine(appDirectory, "x86.zip")
                 ' Lokasi sementara untuk menyimpan file .zip
-                client.DownloadFileAsync(New Uri(urlFolderx86), zipFilePathFolderx86)
+                download = client.DownloadFileTaskAsync(New Uri(urlFolderx86), zipFilePathFolderx86)
                 ' Mendownload file ZIP
-                While client.IsBusy
+                While Not download.IsCompleted
                     Application.DoEvents()
                 End While
+                download.GetAwaiter().GetResult()
                 ExtractZipFile(zipFilePathFolderx86, appDirectory)
                 ' Mengekstrak file dari ZIP
                 File.Delete(zipFilePathFolderx86)
@@ -257,6 +271,8 @@ Public Class Update_Aplikasi_Office
             MsgBoxC.errorp()
             MsgBoxC.MsgTxt.Text = $"Error: {ex.Message}"
             MsgBoxC.ShowDialog()
+            Btn_Update.Enabled = True
+            BtnExit.Enabled = True
         End Try
     End Sub
 
@@ -299,6 +315,8 @@ Public Class Update_Aplikasi_Office
             End If
         End If
 
+        ' Tanpa ukuran total dari server, persentase tidak dihitung
+        If e.TotalBytesToReceive <= 0 Then Exit Sub
         Dim progress As Integer = CInt(e.BytesReceived / e.TotalBytesToReceive * 100)
         ' Menampilkan progress ke label dan progress bar
         ProgressBar1.Value = progress

@@ -126,14 +126,16 @@ Public Class UpdaterTests
     End Sub
 
     ''' <summary>
-    ''' Runs a click on a fresh form of the updater, in an empty folder with no server listening,
-    ''' and returns the MsgBoxC's title and text.
+    ''' Runs a click on a fresh form of the updater, in a folder that holds only Office.exe, with no
+    ''' server listening; checks that Office.exe is kept and returns the MsgBoxC's title and text.
     ''' </summary>
     Private Shared Function ClickWithNoServer(Of T As Form)(click As Action(Of T)) As String
         Dim shown As String = Nothing
         Dim savedDirectory = Module1.appDirectory
         Dim savedServer = Module1.updateServer
         Module1.appDirectory = NewFolder()
+        Dim office = Path.Combine(Module1.appDirectory, "Office.exe")
+        IO.File.WriteAllText(office, "terpasang")
         Module1.updateServer = "http://127.0.0.1:" & UpdateServer.FreePort()
         Try
             OnUiThread(Sub()
@@ -146,6 +148,7 @@ Public Class UpdaterTests
                                shown = MyProject.Forms.MsgBoxC.InfoTxt.Text & ": " & MyProject.Forms.MsgBoxC.MsgTxt.Text
                            End Using
                        End Sub)
+            Assert.Equal("terpasang", IO.File.ReadAllText(office))
         Finally
             Module1.appDirectory = savedDirectory
             Module1.updateServer = savedServer
@@ -160,6 +163,60 @@ Public Class UpdaterTests
         Assert.StartsWith("Pesan Errors: Error: ", ClickWithNoServer(Of Update_Sementara)(Sub(f) f.Btn_Update.PerformClick()))
         Assert.Equal("Perhatian !: File Update_Office.exe tidak ditemukan.",
                      ClickWithNoServer(Of Update_Sementara)(Sub(f) f.StartOfficeApplication()))
+    End Sub
+
+    ''' <summary>
+    ''' Clicks UPDATE against a server that takes the connection and never answers; while that
+    ''' download waits, clicks UPDATE and X, then ends the download. Returns how many downloads
+    ''' reached the server, and whether the form was open during the download and after the error.
+    ''' </summary>
+    Private Shared Function ClicksDuringDownload(Of T As Form)() As String
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim accepted As New List(Of Socket)
+        Dim outcome As String = Nothing
+        Dim savedDirectory = Module1.appDirectory
+        Dim savedServer = Module1.updateServer
+        Module1.appDirectory = NewFolder()
+        Module1.updateServer = "http://" & listener.LocalEndpoint.ToString()
+        Try
+            OnUiThread(Sub()
+                           Using form = Activator.CreateInstance(Of T)(), watch As New Windows.Forms.Timer With {.Interval = 50}
+                               Dim find = Function(name As String) DirectCast(form.Controls.Find(name, True)(0), Button)
+                               Dim openDuring = False
+                               ' Runs while the update waits for its download.
+                               AddHandler watch.Tick, Sub()
+                                                          If Not listener.Pending() Then Return
+                                                          accepted.Add(listener.AcceptSocket())
+                                                          If accepted.Count = 1 Then
+                                                              find("Btn_Update").PerformClick()
+                                                              find("BtnExit").PerformClick()
+                                                              openDuring = form.Visible
+                                                          End If
+                                                          watch.Stop()
+                                                          listener.Stop()
+                                                          accepted.ForEach(Sub(socket) socket.Close())
+                                                      End Sub
+                               form.Show()
+                               watch.Start()
+                               Using Answering(Function(box) box.Exitbt)
+                                   find("Btn_Update").PerformClick()
+                               End Using
+                               outcome = $"{accepted.Count} {openDuring} {form.Visible}"
+                           End Using
+                       End Sub)
+        Finally
+            listener.Stop()
+            Module1.appDirectory = savedDirectory
+            Module1.updateServer = savedServer
+        End Try
+        Return outcome
+    End Function
+
+    <Fact>
+    Public Sub ClicksDuringADownloadStartNoSecondUpdateAndKeepTheFormOpen()
+        Assert.Equal("1 True True", ClicksDuringDownload(Of Update_Aplikasi_Office)())
+        Assert.Equal("1 True True", ClicksDuringDownload(Of Update_Aplikasi_Kasir)())
     End Sub
 
 End Class
