@@ -159,18 +159,18 @@ Public Class Update_Aplikasi_Kasir
             If Not File.Exists(PdfiumViewerFilePath) Then
                 LbDownloadFile.Text = "PdfiumViewer.dll"
 
-                Dim newClosedXmlZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/PdfiumViewer.zip")
-                Dim newClosedXmlZipPath As String = Path.Combine(appDirectory, "PdfiumViewer.zip")
+                Dim newPdfiumViewerZipUrl As String = UpdateUrl("https://updates.example/update_aplikasi/office/PdfiumViewer.zip")
+                Dim newPdfiumViewerZipPath As String = Path.Combine(appDirectory, "PdfiumViewer.zip")
 
-                download = downloadClient.DownloadFileTaskAsync(New Uri(newClosedXmlZipUrl), newClosedXmlZipPath)
+                download = downloadClient.DownloadFileTaskAsync(New Uri(newPdfiumViewerZipUrl), newPdfiumViewerZipPath)
 
                 ' Tunggu hingga pengunduhan selesai
                 While Not download.IsCompleted
                     Application.DoEvents()
                 End While
                 download.GetAwaiter().GetResult()
-                ExtractZipFile(newClosedXmlZipPath, appDirectory)
-                File.Delete(newClosedXmlZipPath)
+                ExtractZipFile(newPdfiumViewerZipPath, appDirectory)
+                File.Delete(newPdfiumViewerZipPath)
             End If
 
             ' Periksa apakah folder ada sebelum melakukan unduhan
@@ -256,15 +256,15 @@ Public Class Update_Aplikasi_Kasir
         Dim totalMB As Double = totalBytesToReceive / 1024 / 1024
 
         ' Konversi ke kilobyte
-        Dim receivedMBs As Double = bytesReceived / 1024
-        Dim totalMBs As Double = totalBytesToReceive / 1024
+        Dim receivedKB As Double = bytesReceived / 1024
+        Dim totalKB As Double = totalBytesToReceive / 1024
 
         ' Tampilkan progress download
         If totalMB > 1 Then
             LbProgress.Text = $"Download Progress: {receivedMB:F2} MB / {totalMB:F2} MB"
 
-        ElseIf totalMBs > 1 Then
-            LbProgress.Text = $"Download Progress: {receivedMBs:F2} KB / {totalMBs:F2} KB"
+        ElseIf totalKB > 1 Then
+            LbProgress.Text = $"Download Progress: {receivedKB:F2} KB / {totalKB:F2} KB"
 
         Else
             ' Jika tidak lebih dari 1 KB, tampilkan dalam byte
@@ -274,7 +274,7 @@ Public Class Update_Aplikasi_Kasir
 
         ' Atur nilai progress bar; tanpa ukuran total dari server, persentase tidak dihitung
         If e.TotalBytesToReceive <= 0 Then Exit Sub
-        Dim persentase As Integer = CInt((e.BytesReceived / CDbl(e.TotalBytesToReceive)) * 100)
+        Dim persentase As Integer = CInt(e.BytesReceived / e.TotalBytesToReceive * 100)
         ProgressBar1.Value = persentase
         LbPersen.Text = $"{persentase}%"
         If persentase = 90 Then

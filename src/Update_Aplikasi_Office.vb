@@ -95,9 +95,7 @@ Public Class Update_Aplikasi_Office
                 End While
                 download.GetAwaiter().GetResult()
 
-                Dim fileNameOldSharp As String = Path.Combine(appDirectory, "ICSharp.zip")
-                Dim newfileNameSharp As String = Path.Combine(appDirectory, "ICSharpCode.SharpZipLib.dll")
-                File.Move(fileNameOldSharp, newfileNameSharp)
+                File.Move(zipFilePathFileSharpZipLib, destinationPathFileSharpZipLib)
 
             End If
 
@@ -300,16 +298,16 @@ Public Class Update_Aplikasi_Office
         Dim totalBytesToReceive As Long = e.TotalBytesToReceive
 
         ' Format pesan berdasarkan besaran file yang sedang didownload
-        Dim totalSizeKB As Double = bytesReceived / 1024 / 1024
-        Dim totalSizeMB As Double = totalBytesToReceive / 1024 / 1024
-        Dim totalSizeKBs As Double = bytesReceived / 1024
-        Dim totalSizeMBs As Double = totalBytesToReceive / 1024
+        Dim receivedMB As Double = bytesReceived / 1024 / 1024
+        Dim totalMB As Double = totalBytesToReceive / 1024 / 1024
+        Dim receivedKB As Double = bytesReceived / 1024
+        Dim totalKB As Double = totalBytesToReceive / 1024
 
-        If totalSizeMB > 1 Then
-            LbProgress.Text = $"Download Progress: {totalSizeKB:F2} MB / {totalSizeMB:F2} MB"
+        If totalMB > 1 Then
+            LbProgress.Text = $"Download Progress: {receivedMB:F2} MB / {totalMB:F2} MB"
         Else
-            If totalSizeMBs > 1 Then
-                LbProgress.Text = $"Download Progress: {totalSizeKBs:F2} KB / {totalSizeMBs:F2} KB"
+            If totalKB > 1 Then
+                LbProgress.Text = $"Download Progress: {receivedKB:F2} KB / {totalKB:F2} KB"
             Else
                 LbProgress.Text = $"Download Progress: {bytesReceived} B / {totalBytesToReceive} B"
             End If
