@@ -54,15 +54,14 @@ Public Class Update_Sementara
             If File.Exists(appOfficePath) Then
                 File.Delete(appOfficePath)
             End If
-            Dim appOfficePath2 As String = Path.Combine(appDirectory, "ICSharpCode.SharpZipLib.dll")
-            If File.Exists(appOfficePath2) Then
-                File.Delete(appOfficePath2)
+            Dim dllPath As String = Path.Combine(appDirectory, "ICSharpCode.SharpZipLib.dll")
+            If File.Exists(dllPath) Then
+                File.Delete(dllPath)
             End If
 
             download.DownloadFile(UpdateUrl("https://updates.example/update_aplikasi/office/Update_Office.exe"), appOfficePath)
             Dim zipFilePath As String = Path.Combine(appDirectory, "ICSharp.zip")
             download.DownloadFile(UpdateUrl("https://updates.example/update_aplikasi/office/ICSharp.zip"), zipFilePath)
-            Dim dllPath As String = Path.Combine(appDirectory, "ICSharpCode.SharpZipLib.dll")
             File.Move(zipFilePath, dllPath)
 
             StartOfficeApplication()
