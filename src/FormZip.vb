@@ -22,10 +22,10 @@ Public Class FormZip
         Dim openfile = New OpenFileDialog
         openfile.Multiselect = False
         if openfile.ShowDialog() = DialogResult.OK then
-            Dim x = openfile.FileName
-            if File.Exists(x) = True Then
-                TxtLokasiFile.Text = x
-                TxtLokasiFolder.Text = Path.GetDirectoryName(x)
+            Dim fileName = openfile.FileName
+            if File.Exists(fileName) = True Then
+                TxtLokasiFile.Text = fileName
+                TxtLokasiFolder.Text = Path.GetDirectoryName(fileName)
                 ' The preview label reads both text boxes, so it is refreshed here whenever the
                 ' picked file changes.
                 if RbtFolder.Checked = True then
@@ -37,7 +37,7 @@ Public Class FormZip
 
                 ' The Zip/UnZip choice only becomes available after an existing file has been
                 ' picked.
-                GroupBox3.Enabled = Enabled
+                GroupBox3.Enabled = True
             End If
         End If
     End Sub
@@ -48,25 +48,25 @@ Public Class FormZip
             if RbtZip.Checked = True Then
                 if RbtFolder.Checked = True Then
                     Dim SourceFolder = TxtLokasiFolder.Text
-                    Dim sourceH = SourceFolder & "\" & Path.GetFileName(TxtLokasiFolder.Text) & ".zip"
+                    Dim zipDestination = SourceFolder & "\" & Path.GetFileName(TxtLokasiFolder.Text) & ".zip"
                     ' An older archive at the destination is removed before the folder is scanned,
                     ' so that it is not packed into the new one, and because File.Move cannot
                     ' overwrite.
-                    If File.Exists(sourceH) = True Then
-                        File.Delete(sourceH)
+                    If File.Exists(zipDestination) = True Then
+                        File.Delete(zipDestination)
                     End If
 
                     ' The archive is written next to the folder, not inside it. If it were written
                     ' inside, the folder scan would pick up the half-written archive as one of its
                     ' own entries. Its name is a fresh one, so no file there is overwritten.
-                    Dim zipFilefolder = TxtLokasiFolder.Text & "." & Path.GetRandomFileName()
-                    CreateZipFolder(SourceFolder, zipFilefolder)
+                    Dim tempZipPath = TxtLokasiFolder.Text & "." & Path.GetRandomFileName()
+                    CreateZipFolder(SourceFolder, tempZipPath)
 
                     ' Example: C:\App\Bin is zipped to a fresh name in C:\App, then moved to
                     ' C:\App\Bin\Bin.zip.
-                    File.Move(zipFilefolder, SourceFolder & "\" & Path.GetFileName(TxtLokasiFolder.Text) & ".zip")
+                    File.Move(tempZipPath, zipDestination)
                     MsgBoxC.checkp()
-                    MsgBoxC.MsgTxt.Text = "Folder Berhasil DiBuat Zip Lokasi Folder : " & SourceFolder & "\" & Path.GetFileName(TxtLokasiFolder.Text) & ".zip"
+                    MsgBoxC.MsgTxt.Text = "Folder Berhasil DiBuat Zip Lokasi Folder : " & zipDestination
                     MsgBoxC.ShowDialog()
                 End If
                 if RbtFile.Checked = True Then
@@ -74,38 +74,35 @@ Public Class FormZip
                     ' This is the parent folder, with its trailing separator kept. Example:
                     ' C:\App\Bin gives C:\App\ and setup.exe is zipped to a fresh name there, so
                     ' that no file in it is overwritten.
-                    Dim sourceFolderFG = SourceFolder.Substring(0, SourceFolder.Length - Path.GetFileName(TxtLokasiFolder.Text).Length)
+                    Dim parentFolder = SourceFolder.Substring(0, SourceFolder.Length - Path.GetFileName(TxtLokasiFolder.Text).Length)
 
-                    Dim SourceFolderZip = sourceFolderFG & "\" & Path.GetRandomFileName()
+                    Dim tempZipPath = parentFolder & "\" & Path.GetRandomFileName()
 
                     Dim sourceFile = TxtLokasiFile.Text
-                    ' This must match SourceFolderZip, because the archive is moved from that
-                    ' path.
-                    Dim zipFilePath = SourceFolderZip
-                    CreateZipFile(sourceFile, zipFilePath)
+                    CreateZipFile(sourceFile, tempZipPath)
 
-                    Dim sourceH = TxtLokasiFolder.Text & "\" & Path.GetFileNameWithoutExtension(TxtLokasiFile.Text) & ".zip"
-                    If File.Exists(sourceH) = True Then
-                        File.Delete(sourceH)
+                    Dim zipDestination = TxtLokasiFolder.Text & "\" & Path.GetFileNameWithoutExtension(TxtLokasiFile.Text) & ".zip"
+                    If File.Exists(zipDestination) = True Then
+                        File.Delete(zipDestination)
                     End If
 
                     ' The archive ends up next to the source file, e.g. C:\App\Bin\setup.zip.
-                    File.Move(SourceFolderZip, sourceH)
+                    File.Move(tempZipPath, zipDestination)
                     MsgBoxC.checkp()
-                    MsgBoxC.MsgTxt.Text = "File Berhasil DiBuat Zip Lokasi Folder : " & sourceH
+                    MsgBoxC.MsgTxt.Text = "File Berhasil DiBuat Zip Lokasi Folder : " & zipDestination
                     MsgBoxC.ShowDialog()
                 End If
             End If
             if RbtUnZip.Checked = True Then
                 ' This is a case-insensitive test of the file's extension.
                 if TxtLokasiFile.Text.ToLower.EndsWith(".zip") Then
-                    Dim x = TxtLokasiFile.Text
-                    Dim y = TxtLokasiFolder.Text
+                    Dim zipFilePath = TxtLokasiFile.Text
+                    Dim extractPath = TxtLokasiFolder.Text
                     ' Entries are extracted into the archive's own folder.
-                    ExtractZipFile(x, y)
+                    ExtractZipFile(zipFilePath, extractPath)
 
                     MsgBoxC.checkp()
-                    MsgBoxC.MsgTxt.Text = "Extract / UnZip Berhasil Lokasi Folder : " & x
+                    MsgBoxC.MsgTxt.Text = "Extract / UnZip Berhasil Lokasi Folder : " & zipFilePath
                     MsgBoxC.ShowDialog()
                 Else
                     MsgBoxC.warningp()
